@@ -237,8 +237,8 @@ Module funcions
 
         Principal.LOG.AppendText(Format(My.Computer.Clock.LocalTime, "dd/MM/yyyy HH:mm:ss"))
         punterobase = Principal.LOG.TextLength()
-        Principal.LOG.AppendText(" - " & txt & vbCr)
-        ' The selection runs from just after the timestamp to the end, trailing vbCr included.
+        Principal.LOG.AppendText(" - " & txt & vbLf)
+        ' The selection runs from just after the timestamp to the end, trailing vbLf included.
         Principal.LOG.Select(punterobase, Principal.LOG.TextLength - punterobase)
         Principal.LOG.SelectionColor = color
         ' Collapses the selection and puts the caret at the end, so the coloured text is not left
@@ -890,26 +890,26 @@ SetIniSetting_Error:
                 ' Format "0.0" also rounds off binary noise. In Double, 12.9 - 12.3 is
                 ' 0.5999999999999996, which is stored as "0.6".
                 DiaLluvia = ComaaPunto(Format(CDbl(PuntoaComa(strlectura(20))) - CDbl(PuntoaComa(LluviaTotal)), "0.0"))
-                Call SetIniSettings("LluviaDia", DiaLluvia, fitxer, "Acumulados")
+                Call SetIniSettings("DiaLluvia", DiaLluvia, fitxer, "Acumulados")
             Else
                 DiaLluvia = ComaaPunto(Format(CDbl(PuntoaComa(DiaLluvia)) + CDbl(PuntoaComa(strlectura(20))) - CDbl(PuntoaComa(LluviaTotal)), "0.0"))
-                Call SetIniSettings("LluviaDia", DiaLluvia, fitxer, "Acumulados")
+                Call SetIniSettings("DiaLluvia", DiaLluvia, fitxer, "Acumulados")
             End If
             'Acumula lluvia del mes
             If MesLluvia = "" Then
                 MesLluvia = ComaaPunto(Format(CDbl(PuntoaComa(strlectura(20))) - CDbl(PuntoaComa(LluviaTotal)), "0.0"))
-                Call SetIniSettings("LluviaMes", MesLluvia, fitxer, "Acumulados")
+                Call SetIniSettings("MesLluvia", MesLluvia, fitxer, "Acumulados")
             Else
                 MesLluvia = ComaaPunto(Format(CDbl(PuntoaComa(MesLluvia)) + CDbl(PuntoaComa(strlectura(20))) - CDbl(PuntoaComa(LluviaTotal)), "0.0"))
-                Call SetIniSettings("LluviaMes", MesLluvia, fitxer, "Acumulados")
+                Call SetIniSettings("MesLluvia", MesLluvia, fitxer, "Acumulados")
             End If
             'Acumula lluvia del año
             If AñoLluvia = "" Then
                 AñoLluvia = ComaaPunto(Format(CDbl(PuntoaComa(strlectura(20))) - CDbl(PuntoaComa(LluviaTotal)), "0.0"))
-                Call SetIniSettings("LluviaAño", strlectura(20), fitxer, "Acumulados")
+                Call SetIniSettings("AñoLluvia", AñoLluvia, fitxer, "Acumulados")
             Else
                 AñoLluvia = ComaaPunto(Format(CDbl(PuntoaComa(AñoLluvia)) + CDbl(PuntoaComa(strlectura(20))) - CDbl(PuntoaComa(LluviaTotal)), "0.0"))
-                Call SetIniSettings("LluviaAño", strlectura(20), fitxer, "Acumulados")
+                Call SetIniSettings("AñoLluvia", AñoLluvia, fitxer, "Acumulados")
             End If
             ' The baseline moves only after the three sums, which all use the previous counter
             ' value.
@@ -1186,11 +1186,11 @@ SetIniSetting_Error:
                 ' largest value seen instead of summing differences. Day rain is taken only when
                 ' above zero.
                 DiaLluvia = ComaaPunto(Format(CDbl(PuntoaComa(strlectura(9))), "0.0"))
-                Call SetIniSettings("LluviaDia", DiaLluvia, fitxer, "Acumulados")
+                Call SetIniSettings("DiaLluvia", DiaLluvia, fitxer, "Acumulados")
             Else
                 If CDbl(PuntoaComa(strlectura(9))) > CDbl(PuntoaComa(DiaLluvia)) Then
                     DiaLluvia = ComaaPunto(Format(CDbl(PuntoaComa(strlectura(9))), "0.0"))
-                    Call SetIniSettings("LluviaDia", DiaLluvia, fitxer, "Acumulados")
+                    Call SetIniSettings("DiaLluvia", DiaLluvia, fitxer, "Acumulados")
                 End If
             End If
         End If
@@ -1198,21 +1198,21 @@ SetIniSetting_Error:
         If MesLluvia = "" Then
             ' Month and year totals are taken even when zero, so an empty value becomes "0.0".
             MesLluvia = ComaaPunto(Format(CDbl(PuntoaComa(strlectura(19))), "0.0"))
-            Call SetIniSettings("LluviaMes", MesLluvia, fitxer, "Acumulados")
+            Call SetIniSettings("MesLluvia", MesLluvia, fitxer, "Acumulados")
         Else
             If CDbl(PuntoaComa(strlectura(19))) > CDbl(PuntoaComa(MesLluvia)) Then
                 MesLluvia = ComaaPunto(Format(CDbl(PuntoaComa(strlectura(19))), "0.0"))
-                Call SetIniSettings("LluviaMes", MesLluvia, fitxer, "Acumulados")
+                Call SetIniSettings("MesLluvia", MesLluvia, fitxer, "Acumulados")
             End If
         End If
         'Acumula lluvia del año
         If AñoLluvia = "" Then
             AñoLluvia = ComaaPunto(Format(CDbl(PuntoaComa(strlectura(20))), "0.0"))
-            Call SetIniSettings("LluviaAño", AñoLluvia, fitxer, "Acumulados")
+            Call SetIniSettings("AñoLluvia", AñoLluvia, fitxer, "Acumulados")
         Else
             If CDbl(PuntoaComa(strlectura(20))) > CDbl(PuntoaComa(AñoLluvia)) Then
                 AñoLluvia = ComaaPunto(Format(CDbl(PuntoaComa(strlectura(20))), "0.0"))
-                Call SetIniSettings("LluviaAño", AñoLluvia, fitxer, "Acumulados")
+                Call SetIniSettings("AñoLluvia", AñoLluvia, fitxer, "Acumulados")
             End If
         End If
 
