@@ -29,12 +29,7 @@ Public Class ServidorWSColo
                                                End Sub
         proceso.Start()
         proceso.BeginOutputReadLine()
-        Dim escucha As Boolean = False
-        For i As Integer = 1 To 50
-            escucha = Salidas.Contains("WSColo en")
-            If escucha Then Exit For
-            Thread.Sleep(100)
-        Next
+        Prueba.Esperar(Function() Salidas.Contains("WSColo en"))
     End Sub
 
     Public ReadOnly Property Salidas As String

@@ -78,10 +78,6 @@ Public MustInherit Class Prueba
         Return GetIniSetting(clave, Ini, "Acumulados")
     End Function
 
-    Protected Function Registrado() As String
-        Return Principal.LOG.Text
-    End Function
-
     ''' <summary>Closes each message box that opens on this thread, so that a test never waits on one.</summary>
     Protected Shared Sub CerrarMensajes()
         Dim reloj As New Windows.Forms.Timer With {.Interval = 200}
@@ -94,7 +90,7 @@ Public MustInherit Class Prueba
     End Sub
 
     ''' <summary>Waits up to five seconds for a condition met on another thread or process.</summary>
-    Protected Shared Function Esperar(ByVal condicion As Func(Of Boolean)) As Boolean
+    Friend Shared Function Esperar(ByVal condicion As Func(Of Boolean)) As Boolean
         For i As Integer = 1 To 50
             If condicion() Then Return True
             Thread.Sleep(100)

@@ -4,7 +4,7 @@ Option Explicit On
 
 Namespace My
     
-    'NOTA: este archivo lo genera el Diseñador de proyectos; Principal es el formulario de inicio.
+    'Principal es el formulario de inicio.
     Partial Friend Class MyApplication
         
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _
