@@ -2,8 +2,8 @@ Public Class Parametros
 
     Private Sub btubeasyweather_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btubeasyweather.Click
         ObriFitxer.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.ProgramFiles
-        Dim flResult As Boolean = ObriFitxer.ShowDialog()
-        txtFicheroEasyWeather.Text = ObriFitxer.FileName
+        Dim flResult As Boolean = (ObriFitxer.ShowDialog() = DialogResult.OK)
+        If flResult Then txtFicheroEasyWeather.Text = ObriFitxer.FileName
     End Sub
 
     Private Sub Parametros_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -64,8 +64,8 @@ Public Class Parametros
 
     Private Sub btub_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btub.Click
         GravarFitxer.InitialDirectory = ("c:\meteoclimatic")
-        Dim flResult As Boolean = GravarFitxer.ShowDialog()
-        txtFicheroGenerado.Text = GravarFitxer.FileName
+        Dim flResult As Boolean = (GravarFitxer.ShowDialog() = DialogResult.OK)
+        If flResult Then txtFicheroGenerado.Text = GravarFitxer.FileName
     End Sub
 
     ''' <summary>

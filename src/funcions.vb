@@ -317,7 +317,7 @@ SetIniSetting_Error:
             and_ok = False
             fitch = Application.StartupPath & "\Configuracion.ini"
             If My.Computer.FileSystem.FileExists(fitch) = False Then
-                missatge("Fichero: " & FicheroEasyWeather & " no encontrado!", Color.Red)
+                missatge("Fichero: " & fitch & " no encontrado!", Color.Red)
                 Exit Sub
             End If
 
@@ -431,11 +431,13 @@ SetIniSetting_Error:
                 FileClose(1)
             End If
 
-        Catch ex As Exception When Err.Number = 75
-            ' Only error 75 (path/file access) and 53 (file not found) are handled here. Any other
-            ' exception propagates to the caller.
+        Catch ex As Exception When Err.Number = 75 Or TypeOf ex Is System.IO.EndOfStreamException
+            ' Only error 75 (path/file access), a log tail with fewer than 30 fields (input past
+            ' end of file) and 53 (file not found) are handled here. Any other exception propagates
+            ' to the caller. File 1 is closed, as a failed read leaves it open.
             missatge("Error:" & Err.Number & " " & Err.Description, Color.Red)
-            ' Timer1 is re-enabled only on these two error paths.
+            FileClose(1)
+            ' Timer1 is re-enabled only on these error paths.
             Principal.Timer1.Enabled = True
             Exit Sub
         Catch ex As Exception When Err.Number = 53
@@ -463,7 +465,7 @@ SetIniSetting_Error:
             and_ok = False
             fitch = Application.StartupPath & "\Configuracion.ini"
             If My.Computer.FileSystem.FileExists(fitch) = False Then
-                missatge("Fichero: " & FicheroEasyWeather & " no encontrado!", Color.Red)
+                missatge("Fichero: " & fitch & " no encontrado!", Color.Red)
                 Exit Sub
             End If
 
@@ -678,7 +680,7 @@ SetIniSetting_Error:
             Call LimpiaAcumuladosDia(Format(CDate(strlectura(3)), "dd"))
         End If
 
-        ' A field of '---' is skipped for temperature, humidity, wind and gust.
+        ' A field of '---' is skipped for temperature, humidity, pressure, rain, wind and gust.
         If strlectura(8) <> "---" Then
             'Temperaturas Dia
 
@@ -814,113 +816,116 @@ SetIniSetting_Error:
         End If
 
 
-        'Presion Dia
-        lecturapres = CDbl(PuntoaComa(PuntoaComa(strlectura(12))))
-        ' Pressure has no '---' guard, so field 12 must always parse as a number here.
-        If DiaPresMax = "" Then
-            DiaPresMax = strlectura(12)
-            Call SetIniSettings("DiaPresMax", strlectura(12), fitxer, "Acumulados")
-        Else
-            If CDbl(PuntoaComa(DiaPresMax)) < lecturapres Then
+        If strlectura(12) <> "---" Then
+            'Presion Dia
+            lecturapres = CDbl(PuntoaComa(PuntoaComa(strlectura(12))))
+            If DiaPresMax = "" Then
                 DiaPresMax = strlectura(12)
                 Call SetIniSettings("DiaPresMax", strlectura(12), fitxer, "Acumulados")
+            Else
+                If CDbl(PuntoaComa(DiaPresMax)) < lecturapres Then
+                    DiaPresMax = strlectura(12)
+                    Call SetIniSettings("DiaPresMax", strlectura(12), fitxer, "Acumulados")
+                End If
             End If
-        End If
-        If DiaPresMin = "" Then
-            DiaPresMin = strlectura(12)
-            Call SetIniSettings("DiaPresMin", strlectura(12), fitxer, "Acumulados")
-        Else
-            If CDbl(PuntoaComa(DiaPresMin)) > lecturapres Then
+            If DiaPresMin = "" Then
                 DiaPresMin = strlectura(12)
                 Call SetIniSettings("DiaPresMin", strlectura(12), fitxer, "Acumulados")
+            Else
+                If CDbl(PuntoaComa(DiaPresMin)) > lecturapres Then
+                    DiaPresMin = strlectura(12)
+                    Call SetIniSettings("DiaPresMin", strlectura(12), fitxer, "Acumulados")
+                End If
             End If
-        End If
-        'Presion Mes
-        If MesPresMax = "" Then
-            MesPresMax = strlectura(12)
-            Call SetIniSettings("MesPresMax", strlectura(12), fitxer, "Acumulados")
-        Else
-            If CDbl(PuntoaComa(MesPresMax)) < lecturapres Then
+            'Presion Mes
+            If MesPresMax = "" Then
                 MesPresMax = strlectura(12)
                 Call SetIniSettings("MesPresMax", strlectura(12), fitxer, "Acumulados")
+            Else
+                If CDbl(PuntoaComa(MesPresMax)) < lecturapres Then
+                    MesPresMax = strlectura(12)
+                    Call SetIniSettings("MesPresMax", strlectura(12), fitxer, "Acumulados")
+                End If
             End If
-        End If
-        If MesPresMin = "" Then
-            MesPresMin = strlectura(12)
-            Call SetIniSettings("MesPresMin", strlectura(12), fitxer, "Acumulados")
-        Else
-            If CDbl(PuntoaComa(MesPresMin)) > lecturapres Then
+            If MesPresMin = "" Then
                 MesPresMin = strlectura(12)
                 Call SetIniSettings("MesPresMin", strlectura(12), fitxer, "Acumulados")
+            Else
+                If CDbl(PuntoaComa(MesPresMin)) > lecturapres Then
+                    MesPresMin = strlectura(12)
+                    Call SetIniSettings("MesPresMin", strlectura(12), fitxer, "Acumulados")
+                End If
             End If
-        End If
-        'Presion Año
-        If AñoPresMax = "" Then
-            AñoPresMax = strlectura(12)
-            Call SetIniSettings("AñoPresMax", strlectura(12), fitxer, "Acumulados")
-        Else
-            If CDbl(PuntoaComa(AñoPresMax)) < lecturapres Then
+            'Presion Año
+            If AñoPresMax = "" Then
                 AñoPresMax = strlectura(12)
                 Call SetIniSettings("AñoPresMax", strlectura(12), fitxer, "Acumulados")
+            Else
+                If CDbl(PuntoaComa(AñoPresMax)) < lecturapres Then
+                    AñoPresMax = strlectura(12)
+                    Call SetIniSettings("AñoPresMax", strlectura(12), fitxer, "Acumulados")
+                End If
             End If
-        End If
-        If AñoPresMin = "" Then
-            AñoPresMin = strlectura(12)
-            Call SetIniSettings("AñoPresMin", strlectura(12), fitxer, "Acumulados")
-        Else
-            If CDbl(PuntoaComa(AñoPresMin)) > lecturapres Then
+            If AñoPresMin = "" Then
                 AñoPresMin = strlectura(12)
                 Call SetIniSettings("AñoPresMin", strlectura(12), fitxer, "Acumulados")
+            Else
+                If CDbl(PuntoaComa(AñoPresMin)) > lecturapres Then
+                    AñoPresMin = strlectura(12)
+                    Call SetIniSettings("AñoPresMin", strlectura(12), fitxer, "Acumulados")
+                End If
             End If
         End If
         'Acumulados lluvia
-        If LluviaTotal = "" Then
-            ' The very first reading only sets the baseline. The comparison below is then equal
-            ' and no rain is counted for it.
-            Call SetIniSettings("LluviaTotal", strlectura(20), fitxer, "Acumulados")
-            LluviaTotal = strlectura(20)
-        End If
+        If strlectura(20) <> "---" Then
+            If LluviaTotal = "" Then
+                ' The very first reading only sets the baseline. The comparison below is then equal
+                ' and no rain is counted for it.
+                Call SetIniSettings("LluviaTotal", strlectura(20), fitxer, "Acumulados")
+                LluviaTotal = strlectura(20)
+            End If
 
-        ' Field 20 is a running rain counter, so only the increase since the last reading is added
-        ' to the day, month and year totals. Example: LluviaTotal "12.3" and reading "12.9" give
-        ' 0.6, and a DiaLluvia of "1.2" becomes "1.8".
-        If CDbl(PuntoaComa(LluviaTotal)) < CDbl(PuntoaComa(strlectura(20))) Then
-            'Acumula lluvia del dia
-            If DiaLluvia = "" Then
-                ' Format "0.0" also rounds off binary noise. In Double, 12.9 - 12.3 is
-                ' 0.5999999999999996, which is stored as "0.6".
-                DiaLluvia = ComaaPunto(Format(CDbl(PuntoaComa(strlectura(20))) - CDbl(PuntoaComa(LluviaTotal)), "0.0"))
-                Call SetIniSettings("DiaLluvia", DiaLluvia, fitxer, "Acumulados")
-            Else
-                DiaLluvia = ComaaPunto(Format(CDbl(PuntoaComa(DiaLluvia)) + CDbl(PuntoaComa(strlectura(20))) - CDbl(PuntoaComa(LluviaTotal)), "0.0"))
-                Call SetIniSettings("DiaLluvia", DiaLluvia, fitxer, "Acumulados")
+            ' Field 20 is a running rain counter, so only the increase since the last reading is added
+            ' to the day, month and year totals. Example: LluviaTotal "12.3" and reading "12.9" give
+            ' 0.6, and a DiaLluvia of "1.2" becomes "1.8".
+            If CDbl(PuntoaComa(LluviaTotal)) < CDbl(PuntoaComa(strlectura(20))) Then
+                'Acumula lluvia del dia
+                If DiaLluvia = "" Then
+                    ' Format "0.0" also rounds off binary noise. In Double, 12.9 - 12.3 is
+                    ' 0.5999999999999996, which is stored as "0.6".
+                    DiaLluvia = ComaaPunto(Format(CDbl(PuntoaComa(strlectura(20))) - CDbl(PuntoaComa(LluviaTotal)), "0.0"))
+                    Call SetIniSettings("DiaLluvia", DiaLluvia, fitxer, "Acumulados")
+                Else
+                    DiaLluvia = ComaaPunto(Format(CDbl(PuntoaComa(DiaLluvia)) + CDbl(PuntoaComa(strlectura(20))) - CDbl(PuntoaComa(LluviaTotal)), "0.0"))
+                    Call SetIniSettings("DiaLluvia", DiaLluvia, fitxer, "Acumulados")
+                End If
+                'Acumula lluvia del mes
+                If MesLluvia = "" Then
+                    MesLluvia = ComaaPunto(Format(CDbl(PuntoaComa(strlectura(20))) - CDbl(PuntoaComa(LluviaTotal)), "0.0"))
+                    Call SetIniSettings("MesLluvia", MesLluvia, fitxer, "Acumulados")
+                Else
+                    MesLluvia = ComaaPunto(Format(CDbl(PuntoaComa(MesLluvia)) + CDbl(PuntoaComa(strlectura(20))) - CDbl(PuntoaComa(LluviaTotal)), "0.0"))
+                    Call SetIniSettings("MesLluvia", MesLluvia, fitxer, "Acumulados")
+                End If
+                'Acumula lluvia del año
+                If AñoLluvia = "" Then
+                    AñoLluvia = ComaaPunto(Format(CDbl(PuntoaComa(strlectura(20))) - CDbl(PuntoaComa(LluviaTotal)), "0.0"))
+                    Call SetIniSettings("AñoLluvia", AñoLluvia, fitxer, "Acumulados")
+                Else
+                    AñoLluvia = ComaaPunto(Format(CDbl(PuntoaComa(AñoLluvia)) + CDbl(PuntoaComa(strlectura(20))) - CDbl(PuntoaComa(LluviaTotal)), "0.0"))
+                    Call SetIniSettings("AñoLluvia", AñoLluvia, fitxer, "Acumulados")
+                End If
+                ' The baseline moves only after the three sums, which all use the previous counter
+                ' value.
+                LluviaTotal = strlectura(20)
+                Call SetIniSettings("LluviaTotal", strlectura(20), fitxer, "Acumulados")
+            ElseIf CDbl(PuntoaComa(LluviaTotal)) > CDbl(PuntoaComa(strlectura(20))) Then
+                'Reinicio pluviometro
+                LluviaTotal = strlectura(20)
+                ' Only the baseline moves on a drop, so the lower counter is never subtracted from the
+                ' day, month or year totals.
+                Call SetIniSettings("LluviaTotal", strlectura(20), fitxer, "Acumulados")
             End If
-            'Acumula lluvia del mes
-            If MesLluvia = "" Then
-                MesLluvia = ComaaPunto(Format(CDbl(PuntoaComa(strlectura(20))) - CDbl(PuntoaComa(LluviaTotal)), "0.0"))
-                Call SetIniSettings("MesLluvia", MesLluvia, fitxer, "Acumulados")
-            Else
-                MesLluvia = ComaaPunto(Format(CDbl(PuntoaComa(MesLluvia)) + CDbl(PuntoaComa(strlectura(20))) - CDbl(PuntoaComa(LluviaTotal)), "0.0"))
-                Call SetIniSettings("MesLluvia", MesLluvia, fitxer, "Acumulados")
-            End If
-            'Acumula lluvia del año
-            If AñoLluvia = "" Then
-                AñoLluvia = ComaaPunto(Format(CDbl(PuntoaComa(strlectura(20))) - CDbl(PuntoaComa(LluviaTotal)), "0.0"))
-                Call SetIniSettings("AñoLluvia", AñoLluvia, fitxer, "Acumulados")
-            Else
-                AñoLluvia = ComaaPunto(Format(CDbl(PuntoaComa(AñoLluvia)) + CDbl(PuntoaComa(strlectura(20))) - CDbl(PuntoaComa(LluviaTotal)), "0.0"))
-                Call SetIniSettings("AñoLluvia", AñoLluvia, fitxer, "Acumulados")
-            End If
-            ' The baseline moves only after the three sums, which all use the previous counter
-            ' value.
-            LluviaTotal = strlectura(20)
-            Call SetIniSettings("LluviaTotal", strlectura(20), fitxer, "Acumulados")
-        ElseIf CDbl(PuntoaComa(LluviaTotal)) > CDbl(PuntoaComa(strlectura(20))) Then
-            'Reinicio pluviometro
-            LluviaTotal = strlectura(20)
-            ' Only the baseline moves on a drop, so the lower counter is never subtracted from the
-            ' day, month or year totals.
-            Call SetIniSettings("LluviaTotal", strlectura(20), fitxer, "Acumulados")
         End If
 
         '------------------------------------------------Viento medio------------------------------------------------------------
@@ -1120,66 +1125,68 @@ SetIniSetting_Error:
         End If
 
 
-        'Presion Dia
-        lecturapres = CDbl(PuntoaComa(PuntoaComa(strlectura(10))))
-        If DiaPresMax = "" Then
-            DiaPresMax = strlectura(10)
-            Call SetIniSettings("DiaPresMax", strlectura(10), fitxer, "Acumulados")
-        Else
-            If CDbl(PuntoaComa(DiaPresMax)) < lecturapres Then
+        If strlectura(10) <> "---" Then
+            'Presion Dia
+            lecturapres = CDbl(PuntoaComa(PuntoaComa(strlectura(10))))
+            If DiaPresMax = "" Then
                 DiaPresMax = strlectura(10)
                 Call SetIniSettings("DiaPresMax", strlectura(10), fitxer, "Acumulados")
+            Else
+                If CDbl(PuntoaComa(DiaPresMax)) < lecturapres Then
+                    DiaPresMax = strlectura(10)
+                    Call SetIniSettings("DiaPresMax", strlectura(10), fitxer, "Acumulados")
+                End If
             End If
-        End If
-        If DiaPresMin = "" Then
-            DiaPresMin = strlectura(10)
-            Call SetIniSettings("DiaPresMin", strlectura(10), fitxer, "Acumulados")
-        Else
-            If CDbl(PuntoaComa(DiaPresMin)) > lecturapres Then
+            If DiaPresMin = "" Then
                 DiaPresMin = strlectura(10)
                 Call SetIniSettings("DiaPresMin", strlectura(10), fitxer, "Acumulados")
+            Else
+                If CDbl(PuntoaComa(DiaPresMin)) > lecturapres Then
+                    DiaPresMin = strlectura(10)
+                    Call SetIniSettings("DiaPresMin", strlectura(10), fitxer, "Acumulados")
+                End If
             End If
-        End If
-        'Presion Mes
-        If MesPresMax = "" Then
-            MesPresMax = strlectura(10)
-            Call SetIniSettings("MesPresMax", strlectura(10), fitxer, "Acumulados")
-        Else
-            If CDbl(PuntoaComa(MesPresMax)) < lecturapres Then
+            'Presion Mes
+            If MesPresMax = "" Then
                 MesPresMax = strlectura(10)
                 Call SetIniSettings("MesPresMax", strlectura(10), fitxer, "Acumulados")
+            Else
+                If CDbl(PuntoaComa(MesPresMax)) < lecturapres Then
+                    MesPresMax = strlectura(10)
+                    Call SetIniSettings("MesPresMax", strlectura(10), fitxer, "Acumulados")
+                End If
             End If
-        End If
-        If MesPresMin = "" Then
-            MesPresMin = strlectura(10)
-            Call SetIniSettings("MesPresMin", strlectura(10), fitxer, "Acumulados")
-        Else
-            If CDbl(PuntoaComa(MesPresMin)) > lecturapres Then
+            If MesPresMin = "" Then
                 MesPresMin = strlectura(10)
                 Call SetIniSettings("MesPresMin", strlectura(10), fitxer, "Acumulados")
+            Else
+                If CDbl(PuntoaComa(MesPresMin)) > lecturapres Then
+                    MesPresMin = strlectura(10)
+                    Call SetIniSettings("MesPresMin", strlectura(10), fitxer, "Acumulados")
+                End If
             End If
-        End If
-        'Presion Año
-        If AñoPresMax = "" Then
-            AñoPresMax = strlectura(10)
-            Call SetIniSettings("AñoPresMax", strlectura(10), fitxer, "Acumulados")
-        Else
-            If CDbl(PuntoaComa(AñoPresMax)) < lecturapres Then
+            'Presion Año
+            If AñoPresMax = "" Then
                 AñoPresMax = strlectura(10)
                 Call SetIniSettings("AñoPresMax", strlectura(10), fitxer, "Acumulados")
+            Else
+                If CDbl(PuntoaComa(AñoPresMax)) < lecturapres Then
+                    AñoPresMax = strlectura(10)
+                    Call SetIniSettings("AñoPresMax", strlectura(10), fitxer, "Acumulados")
+                End If
             End If
-        End If
-        If AñoPresMin = "" Then
-            AñoPresMin = strlectura(10)
-            Call SetIniSettings("AñoPresMin", strlectura(10), fitxer, "Acumulados")
-        Else
-            If CDbl(PuntoaComa(AñoPresMin)) > lecturapres Then
+            If AñoPresMin = "" Then
                 AñoPresMin = strlectura(10)
                 Call SetIniSettings("AñoPresMin", strlectura(10), fitxer, "Acumulados")
+            Else
+                If CDbl(PuntoaComa(AñoPresMin)) > lecturapres Then
+                    AñoPresMin = strlectura(10)
+                    Call SetIniSettings("AñoPresMin", strlectura(10), fitxer, "Acumulados")
+                End If
             End If
         End If
         'Acumulados lluvia
-        If CDbl(PuntoaComa(strlectura(9))) > 0 Then
+        If strlectura(9) <> "---" AndAlso CDbl(PuntoaComa(strlectura(9))) > 0 Then
             'Acumula lluvia del dia
             If DiaLluvia = "" Then
                 ' Cumulus gives period totals rather than a counter, so each total keeps the
@@ -1195,24 +1202,28 @@ SetIniSetting_Error:
             End If
         End If
         'Acumula lluvia del mes
-        If MesLluvia = "" Then
-            ' Month and year totals are taken even when zero, so an empty value becomes "0.0".
-            MesLluvia = ComaaPunto(Format(CDbl(PuntoaComa(strlectura(19))), "0.0"))
-            Call SetIniSettings("MesLluvia", MesLluvia, fitxer, "Acumulados")
-        Else
-            If CDbl(PuntoaComa(strlectura(19))) > CDbl(PuntoaComa(MesLluvia)) Then
+        If strlectura(19) <> "---" Then
+            If MesLluvia = "" Then
+                ' Month and year totals are taken even when zero, so an empty value becomes "0.0".
                 MesLluvia = ComaaPunto(Format(CDbl(PuntoaComa(strlectura(19))), "0.0"))
                 Call SetIniSettings("MesLluvia", MesLluvia, fitxer, "Acumulados")
+            Else
+                If CDbl(PuntoaComa(strlectura(19))) > CDbl(PuntoaComa(MesLluvia)) Then
+                    MesLluvia = ComaaPunto(Format(CDbl(PuntoaComa(strlectura(19))), "0.0"))
+                    Call SetIniSettings("MesLluvia", MesLluvia, fitxer, "Acumulados")
+                End If
             End If
         End If
         'Acumula lluvia del año
-        If AñoLluvia = "" Then
-            AñoLluvia = ComaaPunto(Format(CDbl(PuntoaComa(strlectura(20))), "0.0"))
-            Call SetIniSettings("AñoLluvia", AñoLluvia, fitxer, "Acumulados")
-        Else
-            If CDbl(PuntoaComa(strlectura(20))) > CDbl(PuntoaComa(AñoLluvia)) Then
+        If strlectura(20) <> "---" Then
+            If AñoLluvia = "" Then
                 AñoLluvia = ComaaPunto(Format(CDbl(PuntoaComa(strlectura(20))), "0.0"))
                 Call SetIniSettings("AñoLluvia", AñoLluvia, fitxer, "Acumulados")
+            Else
+                If CDbl(PuntoaComa(strlectura(20))) > CDbl(PuntoaComa(AñoLluvia)) Then
+                    AñoLluvia = ComaaPunto(Format(CDbl(PuntoaComa(strlectura(20))), "0.0"))
+                    Call SetIniSettings("AñoLluvia", AñoLluvia, fitxer, "Acumulados")
+                End If
             End If
         End If
 

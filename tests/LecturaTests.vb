@@ -62,19 +62,42 @@ Public Class LecturaTests
         Assert.EndsWith(" - Datos Incorrectos de Easyweather '---' '---' !", Principal.LOG.Lines(2))
         Assert.Equal("anterior", File.ReadAllText(FicheroGenerado))
         Assert.Equal("1012.8", Acumulado("DiaPresMax"))
+
+        campos = Registro("2026-03-10 11:00:00", "14.0", "---")
+        campos(12) = "---"
+        FicheroEasyWeather = EasyWeather(campos)
+        Lectura()
+        Assert.EndsWith(" - Datos Incorrectos de Easyweather '---' '---' !", Principal.LOG.Lines(3))
+        Assert.Equal({"14.0", "1012.8", ""}, {Acumulado("DiaTempMax"), Acumulado("DiaPresMin"), Acumulado("DiaLluvia")})
+
+        FicheroEasyWeather = Path.Combine(Carpeta, "cortado.dat")
+        File.WriteAllText(FicheroEasyWeather, String.Concat(Enumerable.Repeat(New String("0"c, 40) & vbCrLf, 10)))
+        Lectura()
+        Assert.EndsWith(" Input past end of file.", Principal.LOG.Lines(4))
+        FicheroEasyWeather = EasyWeather(Registro("2026-03-10 12:00:00", "15.0"))
+        Lectura()
+        Assert.Equal("15.0", Acumulado("DiaTempMax"))
     End Sub
+
+    ''' <summary>A realtime.txt of 58 tokens, where the given tokens have the value given.</summary>
+    Private Function Cumulus(ByVal ParamArray cambios As String()) As String
+        Dim tokens As String() = Enumerable.Repeat("0", 58).ToArray()
+        tokens(0) = "10/03/26" : tokens(1) = "10:00:00" : tokens(2) = "12.5" : tokens(3) = "75" : tokens(5) = "9.0"
+        tokens(9) = "1.2" : tokens(10) = "1012.8" : tokens(11) = "225" : tokens(19) = "20.4" : tokens(20) = "130.0"
+        tokens(32) = "25.0" : tokens(51) = "230"
+        For i As Integer = 0 To cambios.Length - 1 Step 2
+            tokens(CInt(cambios(i))) = cambios(i + 1)
+        Next
+        Dim fichero As String = Path.Combine(Carpeta, "realtime.txt")
+        File.WriteAllText(fichero, String.Join(" ", tokens) & vbCrLf)
+        Return fichero
+    End Function
 
     <Theory>
     <InlineData("N", "*AZI=225")>
     <InlineData("S", "*AZI=230")>
     Public Sub CumulusEscribeElInforme(ByVal promedio As String, ByVal azimut As String)
-        Dim tokens As String() = Enumerable.Repeat("0", 58).ToArray()
-        tokens(0) = "10/03/26" : tokens(1) = "10:00:00" : tokens(2) = "12.5" : tokens(3) = "75" : tokens(5) = "9.0"
-        tokens(9) = "1.2" : tokens(10) = "1012.8" : tokens(11) = "225" : tokens(19) = "20.4" : tokens(20) = "130.0"
-        tokens(32) = "25.0" : tokens(51) = "230"
-        Dim fichero As String = Path.Combine(Carpeta, "realtime.txt")
-        File.WriteAllText(fichero, String.Join(" ", tokens) & vbCrLf)
-        Configurar("CU", fichero)
+        Configurar("CU", Cumulus())
         PromedioCumulus = promedio
 
         LecturaCumulus()
@@ -83,6 +106,17 @@ Public Class LecturaTests
         Assert.Equal({"*UPD=10/03/2026 10:00", "*TMP=12.5", "*WND=9.0", azimut, "*BAR=1012.8", "*HUM=75"}, informe.Skip(3).Take(6))
         Assert.Contains("*DGST=25.0", informe)
         Assert.Equal({"1.2", "20.4", "130.0"}, {Acumulado("DiaLluvia"), Acumulado("MesLluvia"), Acumulado("AñoLluvia")})
+    End Sub
+
+    <Fact>
+    Public Sub CumulusSinPresionNiLluviaNoEscribeElInforme()
+        Configurar("CU", Cumulus("9", "---", "10", "---", "19", "---", "20", "---"))
+
+        LecturaCumulus()
+
+        Assert.EndsWith(" - Datos Incorrectos de Cumulus '---' '---' !", Principal.LOG.Lines(0))
+        Assert.False(File.Exists(FicheroGenerado))
+        Assert.Equal({"12.5", "", "", ""}, {Acumulado("DiaTempMax"), Acumulado("DiaPresMax"), Acumulado("DiaLluvia"), Acumulado("AñoLluvia")})
     End Sub
 
     <Fact>

@@ -15,6 +15,12 @@ Public Class PantallasTests
                      {parametros.chkCU.Checked, parametros.chkEW.Checked, parametros.chklogd.Checked, parametros.chklogs.Checked, parametros.chkST.Checked, parametros.chkcu19.Checked, parametros.txtIntervalo.Enabled})
         Assert.Equal("Ubicación del fichero realtime.txt", parametros.Label1.Text)
 
+        CerrarMensajes("DialogForm")
+        parametros.btubeasyweather.PerformClick()
+        CerrarMensajes("DialogForm")
+        parametros.btub.PerformClick()
+        Assert.Equal({"/datos/realtime.txt", "/datos\informe.txt"}, {parametros.txtFicheroEasyWeather.Text, parametros.txtFicheroGenerado.Text})
+
         parametros.chkCU.Checked = False
         parametros.chklogd.Checked = False
         parametros.chkST.Checked = False
@@ -27,8 +33,8 @@ Public Class PantallasTests
         parametros.btGuardar.PerformClick()
 
         Assert.False(parametros.Visible)
-        Assert.Equal({"EW", "S", "N", "S", "900", "ESTNUEVA", "/datos\informe.txt"},
-                     {"Programa", "log", "PromedioCumulus", "StarMeteoclimatic", "Intervalo", "CODEstacion", "FicheroGeneracion"}.Select(Function(clave) GetIniSetting(clave, Ini, "settings")))
+        Assert.Equal({"EW", "S", "N", "S", "900", "ESTNUEVA", "/datos/realtime.txt", "/datos\informe.txt"},
+                     {"Programa", "log", "PromedioCumulus", "StarMeteoclimatic", "Intervalo", "CODEstacion", "FicheroEasyweather", "FicheroGeneracion"}.Select(Function(clave) GetIniSetting(clave, Ini, "settings")))
     End Sub
 
     <Fact>

@@ -78,12 +78,12 @@ Public MustInherit Class Prueba
         Return GetIniSetting(clave, Ini, "Acumulados")
     End Function
 
-    ''' <summary>Closes each message box that opens on this thread, so that a test never waits on one.</summary>
-    Protected Shared Sub CerrarMensajes()
+    ''' <summary>Closes (cancels) the next message box, or dialog of the type named, that opens on this thread, so that a test never waits on one.</summary>
+    Protected Shared Sub CerrarMensajes(Optional ByVal tipo As String = "MessageBox")
         Dim reloj As New Windows.Forms.Timer With {.Interval = 200}
         AddHandler reloj.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                       If f.GetType().Name.Contains("MessageBox") Then f.Close() : reloj.Dispose()
+                                       If f.GetType().Name.Contains(tipo) Then f.Close() : reloj.Dispose()
                                    Next
                                End Sub
         reloj.Start()
