@@ -79,14 +79,14 @@ Public Class LecturaTests
         Assert.Equal("15.0", Acumulado("DiaTempMax"))
     End Sub
 
-    ''' <summary>A realtime.txt of 58 tokens, where the given tokens have the value given.</summary>
-    Private Function Cumulus(ByVal ParamArray cambios As String()) As String
+    ''' <summary>A realtime.txt of 58 tokens, where the tokens at the indexes given are '---'.</summary>
+    Private Function Cumulus(ByVal ParamArray faltan As Integer()) As String
         Dim tokens As String() = Enumerable.Repeat("0", 58).ToArray()
         tokens(0) = "10/03/26" : tokens(1) = "10:00:00" : tokens(2) = "12.5" : tokens(3) = "75" : tokens(5) = "9.0"
         tokens(9) = "1.2" : tokens(10) = "1012.8" : tokens(11) = "225" : tokens(19) = "20.4" : tokens(20) = "130.0"
         tokens(32) = "25.0" : tokens(51) = "230"
-        For i As Integer = 0 To cambios.Length - 1 Step 2
-            tokens(CInt(cambios(i))) = cambios(i + 1)
+        For Each i As Integer In faltan
+            tokens(i) = "---"
         Next
         Dim fichero As String = Path.Combine(Carpeta, "realtime.txt")
         File.WriteAllText(fichero, String.Join(" ", tokens) & vbCrLf)
@@ -110,7 +110,7 @@ Public Class LecturaTests
 
     <Fact>
     Public Sub CumulusSinPresionNiLluviaNoEscribeElInforme()
-        Configurar("CU", Cumulus("9", "---", "10", "---", "19", "---", "20", "---"))
+        Configurar("CU", Cumulus(9, 10, 19, 20))
 
         LecturaCumulus()
 

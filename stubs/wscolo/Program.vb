@@ -3,12 +3,11 @@
 ''' not rebuilt here. It serves SOAP 1.1 at http://localhost:8081/wscolo.asmx, the URL in
 ''' src/app.config, with the three operations of Reference.vb in namespace http://tempuri.org/:
 ''' Establir_Parametres keeps six values under a security code, Veure_Parametres returns them, and
-''' Estacio records a station's check-in and answers with what it recorded. Each call is printed.
+''' Estacio answers that the station is registered, with the time. Each call is printed.
 ''' </summary>
 Module Program
     Const Espacio As String = "http://tempuri.org/"
     Private ReadOnly parametros As New Dictionary(Of String, String)
-    Private ReadOnly estaciones As New Dictionary(Of String, String)
 
     Sub Main()
         Dim servidor As New HttpListener
@@ -30,7 +29,6 @@ Module Program
                     parametros.TryGetValue(valor("codideseguretat"), resultado)
                 Case "Estacio"
                     resultado = "Estacio " & valor("Estaciocodi") & " registrada " & Now.ToString("dd/MM/yyyy HH:mm:ss")
-                    estaciones(valor("codideseguretat")) = resultado
             End Select
             Console.WriteLine(operacion.LocalName & "(" & String.Join(", ", operacion.ChildNodes.Cast(Of XmlNode).Select(Function(n) n.InnerText)) & ") = " & resultado)
             Responder(contexto.Response, operacion.LocalName, resultado)
