@@ -304,44 +304,37 @@ SetIniSetting_Error:
     ''' </summary>
     Sub Lectura()
         Dim camps(30) As String
-        Dim fitxer As Long
+        Dim longitud As Long
         Dim sw As System.IO.StreamWriter
-        Dim rch() As Integer
-        Dim linea, ua As String
-        Dim and_ok As Boolean
+        Dim datos_incorrectos As Boolean
         Dim fitch As String
         Dim i As Integer
 
         Try
 
-            and_ok = False
+            datos_incorrectos = False
             fitch = Application.StartupPath & "\Configuracion.ini"
             If My.Computer.FileSystem.FileExists(fitch) = False Then
                 missatge("Fichero: " & fitch & " no encontrado!", Color.Red)
                 Exit Sub
             End If
 
-            fitxer = FileLen(FicheroEasyWeather)
+            longitud = FileLen(FicheroEasyWeather)
 
             FileOpen(1, FicheroEasyWeather, OpenMode.Input)
             ' The read starts near the end of the log, so only its tail is parsed. Files of 311
             ' bytes or less take the error branch.
-            If fitxer - 310 > 1 Then
-                ' Seek positions are 1-based, so position fitxer - 310 leaves the last 311 bytes
+            If longitud - 310 > 1 Then
+                ' Seek positions are 1-based, so position longitud - 310 leaves the last 311 bytes
                 ' to read.
-                Seek(1, fitxer - 310)
-                linea = ""
+                Seek(1, longitud - 310)
                 For i = 0 To 29
                     ' Input reads one comma-delimited field per call, and the 30 fields are taken
                     ' in order from that offset.
                     Input(1, camps(i))
-                    linea = linea & "|" & camps(i)
                 Next
-                ' FileClose takes file numbers, so the array {1} closes file 1. The log is closed
-                ' before any INI writes start.
-                ReDim rch(0)
-                rch(0) = 1
-                FileClose(rch)
+                ' The log is closed before any INI writes start.
+                FileClose(1)
 
                 ' Extremes are updated before the '---' check below. Valid fields still count even
                 ' when the report is skipped because another field is missing.
@@ -351,10 +344,10 @@ SetIniSetting_Error:
                     ' report.
                     If camps(i) = "---" Then
                         camps(i) = ""
-                        and_ok = True
+                        datos_incorrectos = True
                     End If
                 Next
-                If and_ok Then
+                If datos_incorrectos Then
                     missatge("Datos Incorrectos de Easyweather '---' '---' !", Color.Red)
                 Else
                     ' The report file is overwritten on each successful pass and is not touched
@@ -452,28 +445,27 @@ SetIniSetting_Error:
     ''' </summary>
     Sub LecturaCumulus()
         Dim camps(70) As String
-        Dim fitxer As Long
+        Dim longitud As Long
         Dim sw As System.IO.StreamWriter
-        Dim rch() As Integer
-        Dim linea, ua As String
-        Dim and_ok As Boolean
+        Dim linea As String
+        Dim datos_incorrectos As Boolean
         Dim fitch As String
         Dim i As Integer
 
         Try
 
-            and_ok = False
+            datos_incorrectos = False
             fitch = Application.StartupPath & "\Configuracion.ini"
             If My.Computer.FileSystem.FileExists(fitch) = False Then
                 missatge("Fichero: " & fitch & " no encontrado!", Color.Red)
                 Exit Sub
             End If
 
-            fitxer = FileLen(FicheroEasyWeather)
+            longitud = FileLen(FicheroEasyWeather)
 
             FileOpen(1, FicheroEasyWeather, OpenMode.Input)
             ' The log must be over 100 bytes, and only its first line is used.
-            If fitxer > 100 Then
+            If longitud > 100 Then
                 Seek(1, 1)
                 linea = ""
                 ' Input stops at a comma or at the line end, so the first line must hold no commas
@@ -482,9 +474,7 @@ SetIniSetting_Error:
                 ' Split replaces the 71-slot array, so camps holds exactly as many items as there
                 ' are tokens. Two adjacent spaces give an empty token and shift every later index.
                 camps = Split(linea, " ")
-                ReDim rch(0)
-                rch(0) = 1
-                FileClose(rch)
+                FileClose(1)
 
                 ' Extremes are updated before the '---' check, as in Lectura. Indexes up to 20 are
                 ' read every time, and index 32 when token 6 is present.
@@ -493,10 +483,10 @@ SetIniSetting_Error:
                 For i = 0 To 29
                     If camps(i) = "---" Then
                         camps(i) = ""
-                        and_ok = True
+                        datos_incorrectos = True
                     End If
                 Next
-                If and_ok Then
+                If datos_incorrectos Then
                     missatge("Datos Incorrectos de Cumulus '---' '---' !", Color.Red)
                 Else
                     sw = New System.IO.StreamWriter(FicheroGenerado)
