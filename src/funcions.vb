@@ -253,14 +253,13 @@ Module funcions
     Function GetIniSetting(ByVal strKey As String, ByVal fitxer As String, Optional ByVal strSection As String = "settings") As String
         ' Get the INI value from the file fitxer.
         ' strSection is optional, the default is Settings.
-        Dim l As Long
         Dim strReturn As String
         ' Build up a buffer
         On Error GoTo GetIniSetting_Error
         ' The buffer holds 1024 characters including the terminator, so values over 1023
         ' characters come back truncated.
         strReturn = Space$(1024)
-        l = GetPrivateProfileString(strSection, strKey, "NOT_FOUND", strReturn, 1024, fitxer)
+        GetPrivateProfileString(strSection, strKey, "NOT_FOUND", strReturn, 1024, fitxer)
         ' Remove 0s needed for C
         Do While InStrRev(strReturn, " ") = Len(strReturn)
             ' The API writes the value plus a terminating null, and the rest of the buffer stays
@@ -282,13 +281,11 @@ GetIniSetting_Error:
     ''' Writes one key with the ANSI profile API. The file, section and key are created when absent.
     ''' </summary>
     Sub SetIniSettings(ByVal strKey As String, ByVal strValue As String, ByVal fitxer As String, Optional ByVal strSection As String = "settings")
-        Dim l As Long
-        Dim strFileName As String
         ' Set the INI value in the file fitxer.
         ' strSection is optional, the default is Settings.
         On Error GoTo SetIniSetting_Error
 
-        l = WritePrivateProfileString(strSection, strKey, strValue, fitxer)
+        WritePrivateProfileString(strSection, strKey, strValue, fitxer)
 ' Reached on success too, and only a real error is re-raised with the prefixed message.
 SetIniSetting_Error:
 
@@ -742,7 +739,7 @@ SetIniSetting_Error:
 
         If strlectura(7) <> "---" Then
             'Humedad Dia
-            lecturahum = CDbl(PuntoaComa(PuntoaComa(strlectura(7))))
+            lecturahum = CDbl(PuntoaComa(strlectura(7)))
 
             If DiaHumMax = "" Then
                 DiaHumMax = strlectura(7)
@@ -808,7 +805,7 @@ SetIniSetting_Error:
 
         If strlectura(12) <> "---" Then
             'Presion Dia
-            lecturapres = CDbl(PuntoaComa(PuntoaComa(strlectura(12))))
+            lecturapres = CDbl(PuntoaComa(strlectura(12)))
             If DiaPresMax = "" Then
                 DiaPresMax = strlectura(12)
                 Call SetIniSettings("DiaPresMax", strlectura(12), fitxer, "Acumulados")
@@ -1051,7 +1048,7 @@ SetIniSetting_Error:
 
         If strlectura(3) <> "---" Then
             'Humedad Dia
-            lecturahum = CDbl(PuntoaComa(PuntoaComa(strlectura(3))))
+            lecturahum = CDbl(PuntoaComa(strlectura(3)))
 
             If DiaHumMax = "" Then
                 DiaHumMax = strlectura(3)
@@ -1117,7 +1114,7 @@ SetIniSetting_Error:
 
         If strlectura(10) <> "---" Then
             'Presion Dia
-            lecturapres = CDbl(PuntoaComa(PuntoaComa(strlectura(10))))
+            lecturapres = CDbl(PuntoaComa(strlectura(10)))
             If DiaPresMax = "" Then
                 DiaPresMax = strlectura(10)
                 Call SetIniSettings("DiaPresMax", strlectura(10), fitxer, "Acumulados")
@@ -1321,13 +1318,12 @@ SetIniSetting_Error:
     End Function
     Sub wscolo()
         Dim WS As New org.dynalias.colo.WSColo
-        Dim resposta As String
         Try
 
 
             ' Any exception from this web call is caught and dropped, so the routine never throws
             ' from it.
-            resposta = WS.Estacio("YOUR_SERVICE_KEY", Estacion)
+            WS.Estacio("YOUR_SERVICE_KEY", Estacion)
 
 
         Catch ex As Exception
@@ -1342,9 +1338,8 @@ SetIniSetting_Error:
     Sub EnviamentMeteoclimatic()
         Dim resultat As String
         Dim proces As Process
-        Dim records, i As Integer
+        Dim records As Integer
         Dim linia() As String
-        ReDim linia(10)
 
         If My.Computer.FileSystem.FileExists(FicheroModuloEnvio) = False Then
             missatge("Fichero: moduloenvio.exe, no encontrado!", Color.Red)
@@ -1361,10 +1356,6 @@ SetIniSetting_Error:
         ' its own folder. For example, "C:\Envio\moduloenvio.exe" gives "C:\Envio". The executable
         ' name must keep exactly that length for this to hold.
         proces.StartInfo.WorkingDirectory = Left(FicheroModuloEnvio, Len(FicheroModuloEnvio) - 16)
-
-        For i = 0 To 9
-            linia(i) = ""
-        Next
 
         proces.Start()
         ' All output is read before WaitForExit. Waiting first could hang once the module fills
