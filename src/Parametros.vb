@@ -2,8 +2,7 @@ Public Class Parametros
 
     Private Sub btubeasyweather_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btubeasyweather.Click
         ObriFitxer.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.ProgramFiles
-        Dim flResult As Boolean = (ObriFitxer.ShowDialog() = DialogResult.OK)
-        If flResult Then txtFicheroEasyWeather.Text = ObriFitxer.FileName
+        If ObriFitxer.ShowDialog() = DialogResult.OK Then txtFicheroEasyWeather.Text = ObriFitxer.FileName
     End Sub
 
     Private Sub Parametros_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -11,8 +10,7 @@ Public Class Parametros
         ' The INI sits beside the executable. When it is absent every field stays empty and no
         ' program or log box is checked.
         Dim fileini As String = Application.StartupPath & "\Configuracion.ini"
-        Dim exists As Boolean = My.Computer.FileSystem.FileExists(fileini)
-        If exists Then
+        If My.Computer.FileSystem.FileExists(fileini) Then
             txtFicheroEasyWeather.Text = funcions.GetIniSetting("FicheroEasyweather", fileini, "settings")
             ' Checking EasyWeather first makes it the default. A Programa of CU then checks chkCU,
             ' whose handler unchecks chkEW.
@@ -35,7 +33,7 @@ Public Class Parametros
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btGuardar.Click
+    Private Sub btGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btGuardar.Click
         Dim fileini As String = Application.StartupPath & "\Configuracion.ini"
 
         ' Programa and log are written only when one of their boxes is checked, otherwise the INI
@@ -63,9 +61,8 @@ Public Class Parametros
     End Sub
 
     Private Sub btub_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btub.Click
-        GravarFitxer.InitialDirectory = ("c:\meteoclimatic")
-        Dim flResult As Boolean = (GravarFitxer.ShowDialog() = DialogResult.OK)
-        If flResult Then txtFicheroGenerado.Text = GravarFitxer.FileName
+        GravarFitxer.InitialDirectory = "c:\meteoclimatic"
+        If GravarFitxer.ShowDialog() = DialogResult.OK Then txtFicheroGenerado.Text = GravarFitxer.FileName
     End Sub
 
     ''' <summary>

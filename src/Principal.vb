@@ -203,7 +203,7 @@ Public Class Principal
         ' The module is copied from the program folder only when absent, so an existing copy
         ' beside the export file is never replaced here.
         If Not My.Computer.FileSystem.FileExists(FicheroModuloEnvio) Then
-            My.Computer.FileSystem.CopyFile((Application.StartupPath + "\moduloenvio.exe"), FicheroModuloEnvio, True)
+            My.Computer.FileSystem.CopyFile(Application.StartupPath + "\moduloenvio.exe", FicheroModuloEnvio, True)
         End If
         ' Controlem si es tracta de registre de la versió debugger del programa
         If tipolog = "D" Then
